@@ -115,13 +115,13 @@ Partial Class Form1
         '
         Me.Label1.Location = New System.Drawing.Point(12, 9)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(300, 20)
+        Me.Label1.Size = New System.Drawing.Size(250, 20)
         '
         'DateTimePicker1
         '
-        Me.DateTimePicker1.Location = New System.Drawing.Point(320, 9)
+        Me.DateTimePicker1.Location = New System.Drawing.Point(270, 9)
         Me.DateTimePicker1.Name = "DateTimePicker1"
-        Me.DateTimePicker1.Size = New System.Drawing.Size(185, 20)
+        Me.DateTimePicker1.Size = New System.Drawing.Size(235, 20)
         '
         'PictureBox7
         '
