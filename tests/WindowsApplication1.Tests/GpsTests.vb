@@ -50,6 +50,18 @@ Public Class GpsTests
     End Sub
 
     <Fact>
+    Sub APortThatCannotBeOpenedIsTold()
+        Run(Sub()
+                Dim window As Form3 = OpenGps(Start())
+                window.ComboBox6.Text = "/dev/no-such-port"
+                Dim boxes As List(Of String) = Answering(DialogResult.OK, Sub() window.Button1.PerformClick())
+                Assert.Single(boxes)
+                Assert.StartsWith("Error: ", boxes(0))
+                Assert.Equal("Start GPS", window.Button1.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub ClosingTheGpsWindowStopsItAndBringsBackTheMainWindow()
         Run(Sub()
                 Dim main As Form1 = Start()
