@@ -456,6 +456,7 @@ Partial Class Form1
         'Panel2
         '
         Me.Panel2.Controls.Add(Me.PictureBox8)
+        Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel2.Location = New System.Drawing.Point(8, 8)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(242, 220)
@@ -566,6 +567,7 @@ Partial Class Form1
         '
         'DateTimePicker2
         '
+        Me.DateTimePicker2.Format = System.Windows.Forms.DateTimePickerFormat.Short
         Me.DateTimePicker2.Location = New System.Drawing.Point(60, 44)
         Me.DateTimePicker2.Name = "DateTimePicker2"
         Me.DateTimePicker2.Size = New System.Drawing.Size(160, 20)
@@ -579,6 +581,7 @@ Partial Class Form1
         '
         'DateTimePicker3
         '
+        Me.DateTimePicker3.Format = System.Windows.Forms.DateTimePickerFormat.Short
         Me.DateTimePicker3.Location = New System.Drawing.Point(265, 44)
         Me.DateTimePicker3.Name = "DateTimePicker3"
         Me.DateTimePicker3.Size = New System.Drawing.Size(160, 20)
