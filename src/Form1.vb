@@ -25,7 +25,7 @@ Public Class Form1
         Location_Indecator()
     End Sub
 
-    Private Sub Settings_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged, ComboBox1.SelectedIndexChanged, ComboBox2.SelectedIndexChanged, RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton6.CheckedChanged, DateTimePicker2.ValueChanged, DateTimePicker3.ValueChanged
+    Private Sub Settings_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged, ComboBox2.SelectedIndexChanged, RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton6.CheckedChanged, DateTimePicker2.ValueChanged, DateTimePicker3.ValueChanged
         Prayer_Time_Calculation()
     End Sub
 

@@ -849,7 +849,11 @@ Module Module1
                 Qiblah = Qiblah
             End If
         Else
-            Qiblah = 360 + Qiblah
+            If Val(Qiblah) > 0 Then
+                Qiblah = 180 + Qiblah
+            Else
+                Qiblah = 360 + Qiblah
+            End If
         End If
 
         Form1.Label24.Text = "Qiblah is " + Qiblah + "° E from true N"

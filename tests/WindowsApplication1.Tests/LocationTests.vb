@@ -1,13 +1,4 @@
 Public Class LocationTests
-    Private Shared Sub AddLocation(ByVal main As Form1, ByVal name As String)
-        main.ComboBox3.SelectedIndex = 0
-        main.TextBox1.Text = "51.5"
-        main.TextBox2.Text = "-0.13"
-        main.TextBox3.Text = "11"
-        main.TextBox4.Text = name
-        main.Button1.PerformClick()
-    End Sub
-
     <Fact>
     Sub ChoosingABuiltInLocationShowsItsPlaceAndTimes()
         Run(Sub()
@@ -43,6 +34,25 @@ Public Class LocationTests
                 Assert.Equal("London", main.Label1.Text)
                 Assert.Equal("Longitude: 0.13° W", main.Label33.Text)
                 Assert.Equal(13, main.ComboBox1.SelectedIndex)
+            End Sub)
+    End Sub
+
+    ' Tokyo shown, then "Add New Location": the panel's GMT falls back to "GMT" while the
+    ' fields still hold Tokyo, and the times must stay as they were rather than turn negative.
+    <Fact>
+    Sub AddingANewLocationFromAPlaceFarEastKeepsTheTimes()
+        Run(Sub()
+                Dim main As Form1 = Start()
+                AddLocation(main, "Tokyo", "35.68", "139.69", "GMT +9")
+                main.ComboBox3.SelectedIndex = 2
+                main.ComboBox3.SelectedIndex = 6
+                main.ComboBox3.SelectedIndex = 0
+                Pump(1100)
+                Assert.True(main.Visible)
+                Assert.True(main.Panel1.Visible)
+                For Each time As Label In {main.Label8, main.Label9, main.Label10, main.Label11, main.Label12, main.Label13}
+                    Assert.Matches("^\d\d:\d\d [AP]M$", time.Text)
+                Next
             End Sub)
     End Sub
 

@@ -38,6 +38,17 @@ Module Program
         Return WindowsApplication1.My.MyProject.Forms.Form3
     End Function
 
+    ' Saves a new place through the location panel, as a user would.
+    Sub AddLocation(ByVal main As Form1, ByVal name As String, Optional ByVal latitude As String = "51.5", Optional ByVal longitude As String = "-0.13", Optional ByVal gmt As String = "GMT")
+        main.ComboBox3.SelectedIndex = 0
+        main.TextBox1.Text = latitude
+        main.TextBox2.Text = longitude
+        main.TextBox3.Text = "11"
+        main.TextBox4.Text = name
+        main.ComboBox1.Text = gmt
+        main.Button1.PerformClick()
+    End Sub
+
     ' Lets the windows run (their timers tick) for the given time.
     Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
