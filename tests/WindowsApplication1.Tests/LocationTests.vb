@@ -51,7 +51,7 @@ Public Class LocationTests
                 Assert.True(main.Visible)
                 Assert.True(main.Panel1.Visible)
                 For Each time As Label In {main.Label8, main.Label9, main.Label10, main.Label11, main.Label12, main.Label13}
-                    Assert.Matches("^\d\d:\d\d [AP]M$", time.Text)
+                    Assert.Matches("^\d\d:\d\d (AM|PM)$", time.Text)
                 Next
             End Sub)
     End Sub
