@@ -49,7 +49,6 @@ Module Module1
         Dim g1 As String = 0.01722113502935421 * (DOY - 1)
 
         Dim declination As String = 0.006918 - 0.399912 * Math.Cos(g1) + 0.070257 * Math.Sin(g1) - 0.006758 * Math.Cos(2 * g1) + 0.000907 * Math.Sin(2 * g1) - 0.002697 * Math.Cos(3 * g1) + 0.00148 * Math.Sin(3 * g1)
-        If Val(Lat) < 0 AndAlso Val(declination) >= 0 Then declination = -1 * Val(declination)
 
         ' 3.142857142857143 is 22/7. 57.2727 (180/(22/7)) and 0.0174603 ((22/7)/180) use the same
         ' approximation, so the conversions round-trip. Changing one means changing all of them.
@@ -69,10 +68,11 @@ Module Module1
         ASR_adhan = ASR_adhan * 3.142857142857143 / 180
 
         ' Hour angle in hours, given by Acos in degrees divided by 15, at which the sun is
-        ' Zuhr_adhan below the horizon. The Acos argument leaves -1..1 when that depression is
-        ' never reached at this latitude and date.
-        Dim Ghroob As String = Math.Acos(((-Math.Sin(Zuhr_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat)))) * 57.27272727272727 / 15
-        Dim Ghroob_Asr As String = Math.Acos(((-Math.Sin(ASR_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat)))) * 57.27272727272727 / 15
+        ' Zuhr_adhan below the horizon. The Acos argument falls below -1 when the sun never sinks
+        ' that far at this latitude and date; it is then held at -1, which gives the lowest sun,
+        ' 12 hours from noon.
+        Dim Ghroob As String = Math.Acos(Math.Max(-1, ((-Math.Sin(Zuhr_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat))))) * 57.27272727272727 / 15
+        Dim Ghroob_Asr As String = Math.Acos(Math.Max(-1, ((-Math.Sin(ASR_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat))))) * 57.27272727272727 / 15
 
         ' Local solar noon in clock hours. At GMT +3 and longitude 39.83, (45 - 39.83)/15 = 0.345
         ' h is added to 12, plus the equation of time.
@@ -85,7 +85,7 @@ Module Module1
         If Form1.RadioButton3.Checked = True Then
             ' With RadioButton3 checked, dates from DateTimePicker2 to DateTimePicker3 inclusive
             ' get one extra hour.
-            If Form1.DateTimePicker1.Value < Form1.DateTimePicker2.Value Or Form1.DateTimePicker1.Value > Form1.DateTimePicker3.Value Then
+            If Form1.DateTimePicker1.Value.Date < Form1.DateTimePicker2.Value.Date Or Form1.DateTimePicker1.Value.Date > Form1.DateTimePicker3.Value.Date Then
                 Local_Dhur = Local_Dhur
             Else
                 Local_Dhur = Local_Dhur + 1
@@ -101,9 +101,9 @@ Module Module1
         If Form1.RadioButton1.Checked = True Then
             ' RadioButton1 (saved as "Shafi") uses a shadow factor of 1. Otherwise the factor is 2
             ' (saved as "Hanafi"). The result feeds Label11.
-            TanAlt = 1 + Math.Tan(Lat - declination)
+            TanAlt = 1 + Math.Tan(Math.Abs(Lat - declination))
         Else
-            TanAlt = 2 + Math.Tan(Lat - declination)
+            TanAlt = 2 + Math.Tan(Math.Abs(Lat - declination))
         End If
 
         ' 2*Atan(1) is pi/2, and Sin(Atan(t) + pi/2) equals Cos(Atan(t)), which is 1/Sqrt(1 +
@@ -121,7 +121,7 @@ Module Module1
         x = Local_Dhur_String.IndexOf(".")
         Dim Fas_alzuhr_hr As String
         Dim Fas_alzuhr_mn As Double
-        If x = 0 Then
+        If x = -1 Then
             Fas_alzuhr_hr = Local_Dhur_String
             Form1.Label10.Text = Fas_alzuhr_hr + ":00"
         Else
@@ -141,6 +141,7 @@ Module Module1
 
         ' Noon minus the Zuhr_adhan hour angle is shown in Label8.
         Dim FajrL As String = Val(Local_Dhur) - Val(Ghroob)
+        If Val(FajrL) < 0 Then FajrL = Val(FajrL) + 24
 
         Dim x2 As Integer
         Dim FAjrL_String As String
@@ -150,7 +151,7 @@ Module Module1
         Dim Fas_FAjrL_hr As String
         Dim Fas_FAjrL_mn As Double
 
-        If x2 = 0 Then
+        If x2 = -1 Then
             Fas_FAjrL_hr = FAjrL_String
             Form1.Label8.Text = Fas_FAjrL_hr + ":00"
         Else
@@ -177,7 +178,7 @@ Module Module1
         Dim Fas_FAjrH_hr As String
         Dim Fas_FAjrH_mn As Double
 
-        If x3 = 0 Then
+        If x3 = -1 Then
             Fas_FAjrH_hr = FAjrH_String
             Form1.Label9.Text = Fas_FAjrH_hr + ":00"
         Else
@@ -203,7 +204,7 @@ Module Module1
         Dim Fas_Magrib_hr As String
         Dim Fas_Magrib_mn As Double
 
-        If x41 = 0 Then
+        If x41 = -1 Then
             Fas_Magrib_hr = Magrib_string
             Form1.Label12.Text = Fas_Magrib_hr + ":00"
         Else
@@ -230,7 +231,7 @@ Module Module1
         Dim Fas_sunrise_hr As String
         Dim Fas_Sunrise_mn As Double
 
-        If x51 = 0 Then
+        If x51 = -1 Then
             Fas_sunrise_hr = sunrise_String
             Form1.Label11.Text = Fas_sunrise_hr + ":00"
         Else
@@ -255,6 +256,8 @@ Module Module1
         Else
             Asr = Val(Local_Dhur) + Val(Ghroob_Asr)
         End If
+        ' A time past midnight is shown as the early hour it falls on.
+        If Val(Asr) >= 24 Then Asr = Val(Asr) - 24
 
         Dim x61 As Integer
 
@@ -262,7 +265,7 @@ Module Module1
         Dim Fas_Asr_hr As String
         Dim Fas_Asr_mn As Double
 
-        If x61 = 0 Then
+        If x61 = -1 Then
             Fas_Asr_hr = Asr
             Form1.Label13.Text = Fas_Asr_hr + ":00"
         Else
@@ -1562,6 +1565,9 @@ Module Module1
         writer.WriteLine()
         writer.WriteLine("                            " & Cur_Year & " annual prayer time for " + Form1.ComboBox3.Text)
         writer.WriteLine("                     Prayer calculation method: " + Form1.ComboBox2.Text)
+        ' The daylight saving and Ramadan Isha choices are changed below and put back at the end.
+        Dim Daylight_Saving As Boolean = Form1.RadioButton3.Checked
+        Dim Ramadhan_Isha As Boolean = Form1.RadioButton5.Checked
         ' For method 0, RadioButton6 is forced on so Label13 uses the 1.5-hour gap, which matches
         ' the note written below.
         If Form1.ComboBox2.SelectedIndex = 0 Then
@@ -1609,7 +1615,7 @@ Module Module1
                 ' DateTimePicker2..3 range day by day. CheckBox1 turns it off for the whole year.
                 Form1.RadioButton3.Checked = True
                 Form1.RadioButton4.Checked = False
-                If Form1.DateTimePicker1.Value < Form1.DateTimePicker2.Value Or Form1.DateTimePicker1.Value > Form1.DateTimePicker3.Value Then
+                If Form1.DateTimePicker1.Value.Date < Form1.DateTimePicker2.Value.Date Or Form1.DateTimePicker1.Value.Date > Form1.DateTimePicker3.Value.Date Then
                     Form1.RadioButton3.Checked = False
                     Form1.RadioButton4.Checked = True
                 End If
@@ -1637,6 +1643,10 @@ Module Module1
             Next
         Next
         writer.Close()
+        Form1.RadioButton3.Checked = Daylight_Saving
+        Form1.RadioButton4.Checked = Not Daylight_Saving
+        Form1.RadioButton5.Checked = Ramadhan_Isha
+        Form1.RadioButton6.Checked = Not Ramadhan_Isha
         Form1.DateTimePicker1.Value = Date.Today
 
     End Sub
@@ -1912,7 +1922,7 @@ Module Module1
             ' Inside the RadioButton3 date range, one hour is taken off. Prayer_Time_Calculation
             ' adds that hour back, so ComboBox1 must hold the standard offset.
             If Form1.RadioButton3.Checked = True Then
-                If Form1.DateTimePicker1.Value < Form1.DateTimePicker2.Value Or Form1.DateTimePicker1.Value > Form1.DateTimePicker3.Value Then
+                If Form1.DateTimePicker1.Value.Date < Form1.DateTimePicker2.Value.Date Or Form1.DateTimePicker1.Value.Date > Form1.DateTimePicker3.Value.Date Then
                     gmt_date = (t1 / 60)
                 Else
                     gmt_date = (t1 / 60) - 1
