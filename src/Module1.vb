@@ -53,26 +53,26 @@ Module Module1
         ' 3.142857142857143 is 22/7. 57.2727 (180/(22/7)) and 0.0174603 ((22/7)/180) use the same
         ' approximation, so the conversions round-trip. Changing one means changing all of them.
         Lat = Lat * 3.142857142857143 / 180
-        Dim Zuhr_adhan As String = 18
-        Dim ASR_adhan As String = 18
+        Dim Fajr_adhan As String = 18
+        Dim Isha_adhan As String = 18
 
-        ' These are depression angles in degrees, picked by the ComboBox2 method. Zuhr_adhan
-        ' drives Label8 and ASR_adhan drives Label13, whatever the names say.
-        If Form1.ComboBox2.SelectedIndex = 4 Then Zuhr_adhan = 18 : ASR_adhan = 18
-        If Form1.ComboBox2.SelectedIndex = 3 Then Zuhr_adhan = 15 : ASR_adhan = 15
-        If Form1.ComboBox2.SelectedIndex = 1 Then Zuhr_adhan = 18 : ASR_adhan = 17
-        If Form1.ComboBox2.SelectedIndex = 2 Then Zuhr_adhan = 19.5 : ASR_adhan = 17.5
-        If Form1.ComboBox2.SelectedIndex = 0 Then Zuhr_adhan = 19 : ASR_adhan = 19
+        ' These are depression angles in degrees, picked by the ComboBox2 method. Fajr_adhan
+        ' drives Label8 and Isha_adhan drives Label13.
+        If Form1.ComboBox2.SelectedIndex = 4 Then Fajr_adhan = 18 : Isha_adhan = 18
+        If Form1.ComboBox2.SelectedIndex = 3 Then Fajr_adhan = 15 : Isha_adhan = 15
+        If Form1.ComboBox2.SelectedIndex = 1 Then Fajr_adhan = 18 : Isha_adhan = 17
+        If Form1.ComboBox2.SelectedIndex = 2 Then Fajr_adhan = 19.5 : Isha_adhan = 17.5
+        If Form1.ComboBox2.SelectedIndex = 0 Then Fajr_adhan = 19 : Isha_adhan = 19
 
-        Zuhr_adhan = Zuhr_adhan * 3.142857142857143 / 180
-        ASR_adhan = ASR_adhan * 3.142857142857143 / 180
+        Fajr_adhan = Fajr_adhan * 3.142857142857143 / 180
+        Isha_adhan = Isha_adhan * 3.142857142857143 / 180
 
         ' Hour angle in hours, given by Acos in degrees divided by 15, at which the sun is
-        ' Zuhr_adhan below the horizon. The Acos argument falls below -1 when the sun never sinks
+        ' Fajr_adhan below the horizon. The Acos argument falls below -1 when the sun never sinks
         ' that far at this latitude and date; it is then held at -1, which gives the lowest sun,
         ' 12 hours from noon.
-        Dim Ghroob As String = Math.Acos(Math.Max(-1, ((-Math.Sin(Zuhr_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat))))) * 57.27272727272727 / 15
-        Dim Ghroob_Asr As String = Math.Acos(Math.Max(-1, ((-Math.Sin(ASR_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat))))) * 57.27272727272727 / 15
+        Dim Ghroob_Fajr As String = Math.Acos(Math.Max(-1, ((-Math.Sin(Fajr_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat))))) * 57.27272727272727 / 15
+        Dim Ghroob_Isha As String = Math.Acos(Math.Max(-1, ((-Math.Sin(Isha_adhan) - Math.Sin(declination) * Math.Sin(Lat)) / (Math.Cos(declination) * Math.Cos(Lat))))) * 57.27272727272727 / 15
 
         ' Local solar noon in clock hours. At GMT +3 and longitude 39.83, (45 - 39.83)/15 = 0.345
         ' h is added to 12, plus the equation of time.
@@ -139,8 +139,8 @@ Module Module1
             End If
         End If
 
-        ' Noon minus the Zuhr_adhan hour angle is shown in Label8.
-        Dim FajrL As String = Val(Local_Dhur) - Val(Ghroob)
+        ' Noon minus the Fajr_adhan hour angle is shown in Label8.
+        Dim FajrL As String = Val(Local_Dhur) - Val(Ghroob_Fajr)
         If Val(FajrL) < 0 Then FajrL = Val(FajrL) + 24
 
         Dim x2 As Integer
@@ -222,62 +222,62 @@ Module Module1
 
         ' Noon plus the shadow-length hour angle L is shown in Label11, the slot
         ' Prayer_Time_Remains calls Asr.
-        Dim Sunrise As String = Val(Local_Dhur) + Val(L)
+        Dim Asr As String = Val(Local_Dhur) + Val(L)
 
         Dim x51 As Integer
 
-        Dim sunrise_String As String = Sunrise
-        x51 = sunrise_String.IndexOf(".")
-        Dim Fas_sunrise_hr As String
-        Dim Fas_Sunrise_mn As Double
+        Dim Asr_String As String = Asr
+        x51 = Asr_String.IndexOf(".")
+        Dim Fas_Asr_hr As String
+        Dim Fas_Asr_mn As Double
 
         If x51 = -1 Then
-            Fas_sunrise_hr = sunrise_String
-            Form1.Label11.Text = Fas_sunrise_hr + ":00"
+            Fas_Asr_hr = Asr_String
+            Form1.Label11.Text = Fas_Asr_hr + ":00"
         Else
-            Fas_sunrise_hr = sunrise_String.Substring(0, x51)
-            Fas_Sunrise_mn = sunrise_String.Substring(x51) * 60
-            Fas_Sunrise_mn = Math.Round(Fas_Sunrise_mn)
-            If Fas_Sunrise_mn < 10 Then
-                Form1.Label11.Text = Fas_sunrise_hr & ":0" & Fas_Sunrise_mn
-            ElseIf Fas_Sunrise_mn = 60 Then
-                Form1.Label11.Text = Fas_sunrise_hr + 1 & ":00"
+            Fas_Asr_hr = Asr_String.Substring(0, x51)
+            Fas_Asr_mn = Asr_String.Substring(x51) * 60
+            Fas_Asr_mn = Math.Round(Fas_Asr_mn)
+            If Fas_Asr_mn < 10 Then
+                Form1.Label11.Text = Fas_Asr_hr & ":0" & Fas_Asr_mn
+            ElseIf Fas_Asr_mn = 60 Then
+                Form1.Label11.Text = Fas_Asr_hr + 1 & ":00"
             Else
-                Form1.Label11.Text = Fas_sunrise_hr & ":" & Fas_Sunrise_mn
+                Form1.Label11.Text = Fas_Asr_hr & ":" & Fas_Asr_mn
             End If
         End If
 
-        Dim Asr As String
+        Dim Isha As String
         If Form1.ComboBox2.SelectedIndex = 0 Then
             ' For method 0, Label13 is a fixed time after Label12: 1.5 h with RadioButton6,
             ' otherwise 2 h. The annual file describes that extra 30 minutes as the Ramadhan Isha
             ' adjustment.
-            If Form1.RadioButton6.Checked = True Then Asr = Val(magrib) + 1.5 Else Asr = Val(magrib) + 2
+            If Form1.RadioButton6.Checked = True Then Isha = Val(magrib) + 1.5 Else Isha = Val(magrib) + 2
         Else
-            Asr = Val(Local_Dhur) + Val(Ghroob_Asr)
+            Isha = Val(Local_Dhur) + Val(Ghroob_Isha)
         End If
         ' A time past midnight is shown as the early hour it falls on.
-        If Val(Asr) >= 24 Then Asr = Val(Asr) - 24
+        If Val(Isha) >= 24 Then Isha = Val(Isha) - 24
 
         Dim x61 As Integer
 
-        x61 = Asr.IndexOf(".")
-        Dim Fas_Asr_hr As String
-        Dim Fas_Asr_mn As Double
+        x61 = Isha.IndexOf(".")
+        Dim Fas_Isha_hr As String
+        Dim Fas_Isha_mn As Double
 
         If x61 = -1 Then
-            Fas_Asr_hr = Asr
-            Form1.Label13.Text = Fas_Asr_hr + ":00"
+            Fas_Isha_hr = Isha
+            Form1.Label13.Text = Fas_Isha_hr + ":00"
         Else
-            Fas_Asr_hr = Asr.Substring(0, x61)
-            Fas_Asr_mn = Asr.Substring(x61) * 60
-            Fas_Asr_mn = Math.Round(Fas_Asr_mn)
-            If Fas_Asr_mn < 10 Then
-                Form1.Label13.Text = Fas_Asr_hr & ":0" & Fas_Asr_mn
-            ElseIf Fas_Asr_mn = 60 Then
-                Form1.Label13.Text = Fas_Asr_hr + 1 & ":00"
+            Fas_Isha_hr = Isha.Substring(0, x61)
+            Fas_Isha_mn = Isha.Substring(x61) * 60
+            Fas_Isha_mn = Math.Round(Fas_Isha_mn)
+            If Fas_Isha_mn < 10 Then
+                Form1.Label13.Text = Fas_Isha_hr & ":0" & Fas_Isha_mn
+            ElseIf Fas_Isha_mn = 60 Then
+                Form1.Label13.Text = Fas_Isha_hr + 1 & ":00"
             Else
-                Form1.Label13.Text = Fas_Asr_hr & ":" & Fas_Asr_mn
+                Form1.Label13.Text = Fas_Isha_hr & ":" & Fas_Isha_mn
             End If
         End If
 
