@@ -1653,11 +1653,10 @@ Module Module1
     Sub Save_Properties()
         Dim loc As String = Form1.Label1.Text
         Dim CBox2 As String = Form1.ComboBox2.Text
-        Dim CBox62 As String = Form3.ComboBox6.Text
-        Dim Ramadhan As String
-        Dim Summer_time As String
-        If Form1.RadioButton3.Checked = True Then Ramadhan = "Yes" Else Ramadhan = "No"
-        If Form1.RadioButton5.Checked Then Summer_time = "Yes" Else Summer_time = "No"
+        Dim Daylight_Saving As String
+        Dim Ramadhan_Isha As String
+        If Form1.RadioButton3.Checked = True Then Daylight_Saving = "Yes" Else Daylight_Saving = "No"
+        If Form1.RadioButton5.Checked Then Ramadhan_Isha = "Yes" Else Ramadhan_Isha = "No"
         Dim asr_madhab As String
         If Form1.RadioButton1.Checked = True Then asr_madhab = "Shafi" Else asr_madhab = "Hanafi"
         ' Dates are stored as culture-formatted text, and Load_Properties converts them back. Both
@@ -1676,8 +1675,8 @@ Module Module1
 
         writer.WriteLine(loc)
         writer.WriteLine(CBox2)
-        writer.WriteLine(Ramadhan)
-        writer.WriteLine(Summer_time)
+        writer.WriteLine(Daylight_Saving)
+        writer.WriteLine(Ramadhan_Isha)
         writer.WriteLine(asr_madhab)
         writer.WriteLine(day1)
         writer.WriteLine(day2)
@@ -1687,9 +1686,9 @@ Module Module1
     Sub Load_Properties()
         Dim loc As String
         Dim CBox2 As String
-        Dim Ramadhan As String
-        Dim CBox62 As String
-        Dim Summer_time As String
+        Dim Daylight_Saving As String
+        Dim Ramadhan_Isha As String
+        Dim asr_madhab As String
         Dim day1 As String
         Dim Day2 As String
         Dim reader As System.IO.StreamReader
@@ -1704,35 +1703,32 @@ Module Module1
             While (reader.Peek <> -1)
                 loc = reader.ReadLine()
                 CBox2 = reader.ReadLine()
-                Ramadhan = reader.ReadLine()
-                ' Field positions matter here, not names. The 4th line holds the RadioButton5
-                ' Yes/No that Save_Properties writes as Summer_time, and it drives RadioButton5/6
-                ' below.
-                CBox62 = reader.ReadLine()
+                Daylight_Saving = reader.ReadLine()
+                Ramadhan_Isha = reader.ReadLine()
                 ' The 5th line holds the "Shafi"/"Hanafi" value, and it drives RadioButton1/2.
                 ' Save_Properties and this reader must keep the same seven-line order.
-                Summer_time = reader.ReadLine()
+                asr_madhab = reader.ReadLine()
                 day1 = reader.ReadLine()
                 Day2 = reader.ReadLine()
                 Form1.ComboBox3.Text = loc
                 Form1.ComboBox2.Text = CBox2
                 Form1.DateTimePicker2.Value = day1
                 Form1.DateTimePicker3.Value = Day2
-                If Ramadhan = "Yes" Then
+                If Daylight_Saving = "Yes" Then
                     Form1.RadioButton3.Checked = True
                     Form1.RadioButton4.Checked = False
                 Else
                     Form1.RadioButton4.Checked = True
                     Form1.RadioButton3.Checked = False
                 End If
-                If CBox62 = "Yes" Then
+                If Ramadhan_Isha = "Yes" Then
                     Form1.RadioButton5.Checked = True
                     Form1.RadioButton6.Checked = False
                 Else
                     Form1.RadioButton6.Checked = True
                     Form1.RadioButton5.Checked = False
                 End If
-                If Summer_time = "Shafi" Then
+                If asr_madhab = "Shafi" Then
                     Form1.RadioButton1.Checked = True
                     Form1.RadioButton2.Checked = False
                 Else
