@@ -1042,13 +1042,13 @@ Module Module1
         Dim Lat As String = Form1.TextBox1.Text
         Dim Lon As String = Form1.TextBox2.Text
         Dim Alt As String = Form1.TextBox3.Text
-        Dim Cit As String
-        Dim Ado As String
-        Dim Jew As String
-        Dim Aor As String
-        Dim Roh As String
+        Dim Saved_Lat As String
+        Dim Saved_Lon As String
+        Dim Saved_Name As String
+        Dim Saved_GMT As String
+        Dim Separator As String
 
-        Dim aa As String
+        Dim Saved_Alt As String
         Dim loc As String = Form1.TextBox4.Text
         Dim GMT As String = Form1.ComboBox1.Text
         Dim file_yes_no As String
@@ -1056,8 +1056,7 @@ Module Module1
         Dim writer As System.IO.StreamWriter
 
         ' The file sits in the working directory and holds six-line records: latitude, longitude,
-        ' altitude, name, GMT text, and a separator line. Only position matters; the loop variable
-        ' names do not.
+        ' altitude, name, GMT text, and a separator line.
         file_yes_no = "Pocket_Salah.brth"
         If System.IO.File.Exists(file_yes_no) = False Then
             ' An empty file is created first so that OpenText below has something to open.
@@ -1071,29 +1070,29 @@ Module Module1
         writer = System.IO.File.CreateText("bkb1.bslh")
         reader = System.IO.File.OpenText("Pocket_Salah.brth")
         While (reader.Peek <> -1)
-            Cit = reader.ReadLine()
-            Ado = reader.ReadLine()
-            aa = reader.ReadLine()
-            Jew = reader.ReadLine()
-            Aor = reader.ReadLine()
-            Roh = reader.ReadLine()
+            Saved_Lat = reader.ReadLine()
+            Saved_Lon = reader.ReadLine()
+            Saved_Alt = reader.ReadLine()
+            Saved_Name = reader.ReadLine()
+            Saved_GMT = reader.ReadLine()
+            Separator = reader.ReadLine()
             ' The 4th line of each record is the name, and names must be unique because lookups
             ' and deletes match by name.
-            If Form1.TextBox4.Text = Jew Then
+            If Form1.TextBox4.Text = Saved_Name Then
                 reader.Close()
                 writer.Close()
                 System.IO.File.Delete("bkb1.bslh")
-                MessageBox.Show("Location: " + Jew + " is already exist, please chose different name", "Error", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
+                MessageBox.Show("Location: " + Saved_Name + " is already exist, please chose different name", "Error", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
                 Form1.Label14.Text = "Lat."
                 Exit Sub
 
             Else
-                writer.WriteLine(Cit)
-                writer.WriteLine(Ado)
-                writer.WriteLine(aa)
-                writer.WriteLine(Jew)
-                writer.WriteLine(Aor)
-                writer.WriteLine(Roh)
+                writer.WriteLine(Saved_Lat)
+                writer.WriteLine(Saved_Lon)
+                writer.WriteLine(Saved_Alt)
+                writer.WriteLine(Saved_Name)
+                writer.WriteLine(Saved_GMT)
+                writer.WriteLine(Separator)
             End If
         End While
 
@@ -1125,9 +1124,9 @@ Module Module1
         Dim Lat As String
         Dim Lon As String
         Dim Alt As String
-        Dim Jew As String
-        Dim Aor As String
-        Dim Roh As String
+        Dim Location_Name As String
+        Dim GMT As String
+        Dim Separator As String
 
 
         If System.IO.File.Exists(FileName) = False Then
@@ -1138,10 +1137,10 @@ Module Module1
                 Lat = reader.ReadLine()
                 Lon = reader.ReadLine()
                 Alt = reader.ReadLine()
-                Jew = reader.ReadLine()
-                Aor = reader.ReadLine()
-                Roh = reader.ReadLine()
-                Form1.ComboBox3.Items.Add(Jew)
+                Location_Name = reader.ReadLine()
+                GMT = reader.ReadLine()
+                Separator = reader.ReadLine()
+                Form1.ComboBox3.Items.Add(Location_Name)
             End While
             reader.Close()
         End If
@@ -1154,8 +1153,8 @@ Module Module1
         Dim Lat As String
         Dim Lon As String
         Dim Alt As String
-        Dim Ony As String
-        Dim Ado As String
+        Dim Location_Name As String
+        Dim GMT As String
 
 
         If System.IO.File.Exists(FileName) = False Then
@@ -1165,18 +1164,18 @@ Module Module1
                 Lat = reader.ReadLine()
                 Lon = reader.ReadLine()
                 Alt = reader.ReadLine()
-                Ony = reader.ReadLine()
-                Ado = reader.ReadLine()
+                Location_Name = reader.ReadLine()
+                GMT = reader.ReadLine()
                 Separator = reader.ReadLine()
                 ' The loop does not stop at a match, so if two records shared a name the last one
                 ' would be used.
-                If Form1.ComboBox3.Text = Ony Then
+                If Form1.ComboBox3.Text = Location_Name Then
                     Form1.TextBox1.Text = Lat
                     Form1.TextBox2.Text = Lon
                     Form1.TextBox3.Text = Alt
-                    Form1.TextBox4.Text = Ony
-                    Form1.ComboBox1.Text = Ado
-                    Form1.ComboBox3.Text = Ony
+                    Form1.TextBox4.Text = Location_Name
+                    Form1.ComboBox1.Text = GMT
+                    Form1.ComboBox3.Text = Location_Name
                 End If
             End While
 
@@ -1215,14 +1214,14 @@ Module Module1
 
 
         Dim FileName As String = "Pocket_Salah.brth"
-        Dim Lat As String
         Dim Lon As String
+        Dim Alt As String
 
         Dim ATN_DONE As String = "No"
-        Dim Cit As String
-        Dim Jew As String
-        Dim Aor As String
-        Dim Roh As String
+        Dim Lat As String
+        Dim Location_Name As String
+        Dim GMT As String
+        Dim Separator As String
 
         If System.IO.File.Exists(FileName) = False Then
             MessageBox.Show("Can’t delete (" + Form1.ComboBox3.Text + ") because it is a built in location", "Error", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
@@ -1234,21 +1233,21 @@ Module Module1
         writer = System.IO.File.CreateText("bkb2.bslh")
         reader = System.IO.File.OpenText("Pocket_Salah.brth")
         While (reader.Peek <> -1)
-            Cit = reader.ReadLine()
             Lat = reader.ReadLine()
             Lon = reader.ReadLine()
-            Jew = reader.ReadLine()
-            Aor = reader.ReadLine()
-            Roh = reader.ReadLine()
-            If Form1.ComboBox3.Text = Jew Then
-                ATN_DONE = Jew
+            Alt = reader.ReadLine()
+            Location_Name = reader.ReadLine()
+            GMT = reader.ReadLine()
+            Separator = reader.ReadLine()
+            If Form1.ComboBox3.Text = Location_Name Then
+                ATN_DONE = Location_Name
             Else
-                writer.WriteLine(Cit)
                 writer.WriteLine(Lat)
                 writer.WriteLine(Lon)
-                writer.WriteLine(Jew)
-                writer.WriteLine(Aor)
-                writer.WriteLine(Roh)
+                writer.WriteLine(Alt)
+                writer.WriteLine(Location_Name)
+                writer.WriteLine(GMT)
+                writer.WriteLine(Separator)
             End If
         End While
 
