@@ -1747,7 +1747,7 @@ Module Module1
         ' order of these steps is the field order.
         If gps_string.Substring(0, 6) = "$GPGGA" Then
             x = gps_string.IndexOf(",")
-            Dim father1 As String = gps_string.Substring(0, x)
+            Dim sentence_id As String = gps_string.Substring(0, x)
             gps_string = gps_string.Substring(x + 1)
 
             y = gps_string.IndexOf(",")
@@ -1771,29 +1771,29 @@ Module Module1
             gps_string = gps_string.Substring(z1 + 1)
 
             year_index = gps_string.IndexOf(",")
-            Dim number_sats As String = gps_string.Substring(0, year_index)
+            Dim fix_quality As String = gps_string.Substring(0, year_index)
             gps_string = gps_string.Substring(year_index + 1)
 
             p1 = gps_string.IndexOf(",")
-            Dim accuracy As String = gps_string.Substring(0, p1)
+            Dim satellites As String = gps_string.Substring(0, p1)
             gps_string = gps_string.Substring(p1 + 1)
 
             p2 = gps_string.IndexOf(",")
-            Dim sea_level As String = gps_string.Substring(0, p2)
+            Dim hdop As String = gps_string.Substring(0, p2)
             gps_string = gps_string.Substring(p2 + 1)
 
             sec_gmt_index = gps_string.IndexOf(",")
-            Dim Geoid_sea_level As String = gps_string.Substring(0, sec_gmt_index)
+            Dim altitude As String = gps_string.Substring(0, sec_gmt_index)
             gps_string = gps_string.Substring(sec_gmt_index + 1)
 
             dot_index1 = gps_string.IndexOf(",")
-            Dim time_dif As String = gps_string.Substring(0, dot_index1)
+            Dim altitude_unit As String = gps_string.Substring(0, dot_index1)
             gps_string = gps_string.Substring(dot_index1 + 1)
-            Dim lllatlll = latitude_val.Length
-            Dim lllonlll = longitude_val.Length
+            Dim latitude_length = latitude_val.Length
+            Dim longitude_length = longitude_val.Length
             ' Latitude or longitude text shorter than 3 characters is treated as no fix. Index 13
             ' maps to offset 0 in Prayer_Time_Calculation.
-            If lllatlll < 3 Or lllonlll < 3 Then
+            If latitude_length < 3 Or longitude_length < 3 Then
                 Form1.TextBox1.Text = "0.00"
                 Form1.TextBox2.Text = "0.00"
                 Form1.TextBox3.Text = "0.00"
@@ -1828,8 +1828,8 @@ Module Module1
             Dim mon1 As Integer = gps_string.Substring(rmc_index + 3, 2)
             Dim year1 As Integer = "20" + gps_string.Substring(rmc_index + 5, 2)
 
-            Dim latitude_degree, latitude_minute, longitude_degree, longitude_minute, final_hour, final_min As String
-            Dim lat_hour, lat_min, hr_sys, mon_sys, dy_sys, yr_sys, hour_sys As Integer
+            Dim latitude_degree, latitude_minute, longitude_degree, longitude_minute, latitude, longitude As String
+            Dim utc_hour, utc_min, hr_sys, mon_sys, dy_sys, yr_sys, hour_sys As Integer
             Dim d1, d2, d3 As DateTime
             Dim t1 As Integer
             d1 = DateAndTime.Today()
@@ -1843,35 +1843,34 @@ Module Module1
             ' Latitude is ddmm.mmmm and longitude is dddmm.mmmm. For example, "4007.2000" gives 40
             ' + 7.2/60 = 40.12, and "08815.6000" with W gives -(88 + 15.6/60) = -88.26.
             latitude_degree = latitude_val.Substring(0, 2)
-            latitude_minute = latitude_val.Substring(2, lllatlll - 2)
+            latitude_minute = latitude_val.Substring(2, latitude_length - 2)
             longitude_degree = longitude_val.Substring(0, 3)
-            longitude_minute = longitude_val.Substring(3, lllonlll - 3)
+            longitude_minute = longitude_val.Substring(3, longitude_length - 3)
 
             If north_south = "N" Then
-                final_hour = Val(latitude_degree) + (Val(latitude_minute) / 60)
+                latitude = Val(latitude_degree) + (Val(latitude_minute) / 60)
             Else
-                final_hour = (Val(latitude_degree) + (Val(latitude_minute) / 60)) * -1
+                latitude = (Val(latitude_degree) + (Val(latitude_minute) / 60)) * -1
             End If
             '*****
             If west_east = "E" Then
-                final_min = Val(longitude_degree) + (Val(longitude_minute) / 60)
+                longitude = Val(longitude_degree) + (Val(longitude_minute) / 60)
             Else
-                final_min = (Val(longitude_degree) + (Val(longitude_minute) / 60)) * -1
+                longitude = (Val(longitude_degree) + (Val(longitude_minute) / 60)) * -1
             End If
-            Form1.TextBox1.Text = Math.Round(final_hour * 10000) / 10000
-            Form1.TextBox2.Text = Math.Round(final_min * 10000) / 10000
+            Form1.TextBox1.Text = Math.Round(latitude * 10000) / 10000
+            Form1.TextBox2.Text = Math.Round(longitude * 10000) / 10000
             '*****
-            If Geoid_sea_level = "" Then
+            If altitude = "" Then
                 Form1.TextBox3.Text = 0
             Else
-                ' In a GGA sentence the 9th field after the time is the antenna altitude, so this
-                ' variable carries the altitude into TextBox3. Empty means 0.
-                Form1.TextBox3.Text = Geoid_sea_level
+                ' In a GGA sentence the 9th field after the time is the altitude. Empty means 0.
+                Form1.TextBox3.Text = altitude
             End If
 
             ' gmt1 is the GGA time, hhmmss in UTC; only hours and minutes are used.
-            lat_hour = gmt1.Substring(0, 2)
-            lat_min = gmt1.Substring(2, 2)
+            utc_hour = gmt1.Substring(0, 2)
+            utc_min = gmt1.Substring(2, 2)
 
             Dim if_true_pm As String
             Dim pm_am As String
@@ -1906,7 +1905,7 @@ Module Module1
             ' clock. pm_am holds the hour and hr_sys holds the minute of Now(). Both include the
             ' date, so a gap that crosses midnight still works: UTC 23:00 and local 01:00 the next
             ' day give +120 minutes.
-            d3 = year1 & "-" & mon1 & "-" & dayy1 & " " & lat_hour & ":" & lat_min & ":00"
+            d3 = year1 & "-" & mon1 & "-" & dayy1 & " " & utc_hour & ":" & utc_min & ":00"
             d2 = yr_sys & "-" & mon_sys & "-" & dy_sys & " " & hour_sys & ":" & hr_sys & ":00"
 
             ' DateDiff(Minute, d3, d2) is d2 - d3, so places ahead of UTC come out positive. 180
