@@ -328,7 +328,7 @@ Module Module1
         Dim time4 As String
         Dim time5 As String
 
-        Dim time44 As String
+        Dim next_prayer As String
 
         Dim delt0 As String
         Dim delt1 As String
@@ -338,7 +338,7 @@ Module Module1
         Dim delt5 As String
 
         Dim dec_diff As String
-        Dim dec_diff_index As String
+        Dim countdown_text As String
         '*** from Fajer ***
         time0 = Form1.Label8.Text
         ' Label text must be "hh:mm AM" or "hh:mm PM". The last two characters choose AM or PM,
@@ -432,7 +432,7 @@ Module Module1
             If hour = 12 Then time5 = hour + min / 60 Else time5 = hour + 12 + min / 60
         End If
 
-        time44 = "-----"
+        next_prayer = "-----"
         delt0 = Val(time0) - Val(st)
         delt1 = Val(time1) - Val(st)
         delt2 = Val(time2) - Val(st)
@@ -446,23 +446,23 @@ Module Module1
 
         ' The checks run in day order with ">=", so a later prayer with an equal delta takes over.
         ' A delta of exactly 0 still counts as upcoming.
-        If Val(dec_diff) >= Val(delt0) And Val(delt0) >= 0 Then dec_diff = Val(delt0) : time44 = "Fajr"
-        If Val(dec_diff) >= Val(delt1) And Val(delt1) >= 0 Then dec_diff = Val(delt1) : time44 = "Sunrise"
-        If Val(dec_diff) >= Val(delt2) And Val(delt2) >= 0 Then dec_diff = Val(delt2) : time44 = "Zuhr"
-        If Val(dec_diff) >= Val(delt3) And Val(delt3) >= 0 Then dec_diff = Val(delt3) : time44 = "Asr"
-        If Val(dec_diff) >= Val(delt4) And Val(delt4) >= 0 Then dec_diff = Val(delt4) : time44 = "Maghrib"
-        If Val(dec_diff) >= Val(delt5) And Val(delt5) >= 0 Then dec_diff = Val(delt5) : time44 = "Isha"
+        If Val(dec_diff) >= Val(delt0) And Val(delt0) >= 0 Then dec_diff = Val(delt0) : next_prayer = "Fajr"
+        If Val(dec_diff) >= Val(delt1) And Val(delt1) >= 0 Then dec_diff = Val(delt1) : next_prayer = "Sunrise"
+        If Val(dec_diff) >= Val(delt2) And Val(delt2) >= 0 Then dec_diff = Val(delt2) : next_prayer = "Zuhr"
+        If Val(dec_diff) >= Val(delt3) And Val(delt3) >= 0 Then dec_diff = Val(delt3) : next_prayer = "Asr"
+        If Val(dec_diff) >= Val(delt4) And Val(delt4) >= 0 Then dec_diff = Val(delt4) : next_prayer = "Maghrib"
+        If Val(dec_diff) >= Val(delt5) And Val(delt5) >= 0 Then dec_diff = Val(delt5) : next_prayer = "Isha"
         ' 100 is still there only when every time today has passed. The countdown then wraps to
         ' tomorrow's Fajr, for example st 22.5 and Fajr 4.25 give 24 - 22.5 + 4.25 = 5.75, shown
         ' as 5:45.
-        If dec_diff = 100 Then dec_diff = 24 - st + time0 : time44 = "Fajr"
+        If dec_diff = 100 Then dec_diff = 24 - st + time0 : next_prayer = "Fajr"
 
-        dec_diff_index = Form1.Label23.Text
+        countdown_text = Form1.Label23.Text
 
         ' The separator alternates on each call. If the current text has no ":" the new text gets
         ' one, and if it has one the new text gets a space. Repeated calls therefore make the
         ' colon blink.
-        x = dec_diff_index.IndexOf(":")
+        x = countdown_text.IndexOf(":")
         If Val(dec_diff) = 0 Then
             If x = -1 Then
                 Form1.Label23.Text = "0:00"
@@ -510,12 +510,12 @@ Module Module1
                 End If
             End If
         End If
-        ' Label22 and the colours below both depend on time44. Progress_Par reads the red label to
-        ' choose its interval.
-        Form1.Label22.Text = "to " + time44
+        ' Label22 and the colours below both depend on next_prayer. Progress_Par reads the red
+        ' label to choose its interval.
+        Form1.Label22.Text = "to " + next_prayer
         '**** make the next prayer red
 
-        If time44 = "Fajr" Then
+        If next_prayer = "Fajr" Then
             ' Exactly one time label and its caption are red, and exactly one PictureBox is
             ' visible, in each branch.
             Form1.Label2.ForeColor = Color.Red
@@ -540,7 +540,7 @@ Module Module1
             Form1.PictureBox6.Visible = False
 
         End If
-        If time44 = "Sunrise" Then
+        If next_prayer = "Sunrise" Then
             Form1.Label3.ForeColor = Color.Red
             Form1.Label9.ForeColor = Color.Red
 
@@ -562,7 +562,7 @@ Module Module1
             Form1.PictureBox6.Visible = False
             Form1.PictureBox7.Visible = False
         End If
-        If time44 = "Zuhr" Then
+        If next_prayer = "Zuhr" Then
             Form1.Label4.ForeColor = Color.Red
             Form1.Label10.ForeColor = Color.Red
 
@@ -584,7 +584,7 @@ Module Module1
             Form1.PictureBox6.Visible = False
             Form1.PictureBox7.Visible = False
         End If
-        If time44 = "Asr" Then
+        If next_prayer = "Asr" Then
             Form1.Label5.ForeColor = Color.Red
             Form1.Label11.ForeColor = Color.Red
 
@@ -606,7 +606,7 @@ Module Module1
             Form1.PictureBox6.Visible = False
             Form1.PictureBox7.Visible = False
         End If
-        If time44 = "Maghrib" Then
+        If next_prayer = "Maghrib" Then
             Form1.Label6.ForeColor = Color.Red
             Form1.Label12.ForeColor = Color.Red
             Form1.Label2.ForeColor = Color.Black
@@ -626,7 +626,7 @@ Module Module1
             Form1.PictureBox6.Visible = False
             Form1.PictureBox7.Visible = False
         End If
-        If time44 = "Isha" Then
+        If next_prayer = "Isha" Then
             Form1.Label7.ForeColor = Color.Red
             Form1.Label13.ForeColor = Color.Red
             Form1.Label2.ForeColor = Color.Black
