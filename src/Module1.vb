@@ -1475,8 +1475,8 @@ Module Module1
     '####################################################
     Sub Add_Monthly_Information()
 
-        Dim Fromy As New Integer
-        Dim Toy As New Integer
+        Dim Fromy As Integer
+        Dim Toy As Integer
 
         Form1.Label39.Text = Form1.Label1.Text
 
@@ -2024,7 +2024,7 @@ Module Module1
 
         If System.IO.File.Exists(FileName) = True Then
             Dim proc As New System.Diagnostics.Process
-            proc.StartInfo.FileName = "ToggleInputPanel.exe"
+            proc.StartInfo.FileName = FileName
             proc.StartInfo.Arguments = " "
             proc.Start()
         Else
