@@ -1,13 +1,13 @@
 Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The Champaign entry with the settings Delete_Location falls back to is shown until
-        ' Load_Properties brings back the ones saved at the last close.
+        ' The Champaign entry with ISNA, Shafi, no daylight saving and no Ramadan Isha is shown until
+        ' Load_Properties brings back the settings saved at the last close.
         Add_Saved_Locations()
         ComboBox3.SelectedIndex = 2
         ComboBox2.Text = "Islamic Society of North America (ISNA)"
         RadioButton1.Checked = True
-        RadioButton3.Checked = True
+        RadioButton4.Checked = True
         RadioButton6.Checked = True
         Load_Properties()
         ComboBox4.Text = Date.Today.Month

@@ -32,6 +32,7 @@ Public Class MonthTests
                 ' A date picked in the picker keeps the time of day the picker started with.
                 main.DateTimePicker2.Value = New Date(year, 2, 1, 10, 30, 0)
                 main.DateTimePicker3.Value = New Date(year, 2, 10)
+                main.RadioButton3.Checked = True
                 main.TabControl1.SelectedTab = main.TabPage4
                 main.Button6.PerformClick()
                 Dim lines() As String = File.ReadAllLines("Pocket_Salah_Annual.txt")

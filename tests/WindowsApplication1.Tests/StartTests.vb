@@ -8,6 +8,7 @@ Public Class StartTests
                 Assert.Equal(6, main.ComboBox1.SelectedIndex)
                 Assert.Equal(3, main.ComboBox2.SelectedIndex)
                 Assert.True(main.RadioButton1.Checked)
+                Assert.True(main.RadioButton4.Checked)
                 Assert.True(main.RadioButton6.Checked)
                 For Each time As Label In {main.Label8, main.Label9, main.Label10, main.Label11, main.Label12, main.Label13}
                     Assert.Matches("^\d\d:\d\d (AM|PM)$", time.Text)
